@@ -88,20 +88,20 @@ namespace VS2017CSF35
             }
             SylazoGridMap1.GetCell(2, 2).CornerNote = true;
             SylazoGridMap1.GetCell(2, 2).CornerSize = 6;
-            SylazoGridMap1.GetCell(2, 2).CornerPosition = ClsSylazoCell.EnumCornerPosition.TopLeft;
+            SylazoGridMap1.GetCell(2, 2).CornerPosition = ClsSylazoCell.EnumCornerPosition.LeftTop;
 
             SylazoGridMap1.GetCell(4, 2).CornerNote = true;
             SylazoGridMap1.GetCell(4, 2).CornerSize = 6;
-            SylazoGridMap1.GetCell(4, 2).CornerPosition = ClsSylazoCell.EnumCornerPosition.TopRight;
+            SylazoGridMap1.GetCell(4, 2).CornerPosition = ClsSylazoCell.EnumCornerPosition.RightTop;
             SylazoGridMap1.GetCell(4, 2).CornerColor = Color.Red;
 
             SylazoGridMap1.GetCell(2, 4).CornerNote = true;
             SylazoGridMap1.GetCell(2, 4).CornerSize = 6;
-            SylazoGridMap1.GetCell(2, 4).CornerPosition = ClsSylazoCell.EnumCornerPosition.BottomLeft;
+            SylazoGridMap1.GetCell(2, 4).CornerPosition = ClsSylazoCell.EnumCornerPosition.LeftBottom;
 
             SylazoGridMap1.GetCell(4, 4).CornerNote = true;
             SylazoGridMap1.GetCell(4, 4).CornerSize = 6;
-            SylazoGridMap1.GetCell(4, 4).CornerPosition = ClsSylazoCell.EnumCornerPosition.BottomRight;
+            SylazoGridMap1.GetCell(4, 4).CornerPosition = ClsSylazoCell.EnumCornerPosition.RightBottom;
             SylazoGridMap1.GetCell(4, 4).CornerColor = Color.Green;
 
             SylazoGridMap1.Redraw();
@@ -116,7 +116,7 @@ namespace VS2017CSF35
             nCell.CellForeColor = Color.Black;
             nCell.CornerNote = true;
             nCell.CornerSize = 7;
-            nCell.CornerPosition = ClsSylazoCell.EnumCornerPosition.TopRight;
+            nCell.CornerPosition = ClsSylazoCell.EnumCornerPosition.RightTop;
             nCell.CornerColor = Color.Red;
             SylazoGridMap1.SetCell(nCell);
         }
@@ -443,7 +443,7 @@ namespace VS2017CSF35
                     c.CellBackgroundImagePosition = ContentAlignment.BottomRight;
                     c.CornerNote = true;
                     c.CornerColor = CornerCellColor;
-                    c.CornerPosition = ClsSylazoCell.EnumCornerPosition.TopRight;
+                    c.CornerPosition = ClsSylazoCell.EnumCornerPosition.RightTop;
                     c.CornerSize = CornerSize;
                 }
             }
@@ -460,7 +460,7 @@ namespace VS2017CSF35
                     c.CellBackgroundImagePosition = ContentAlignment.BottomRight;
                     c.CornerNote = true;
                     c.CornerColor = CornerCellColor;
-                    c.CornerPosition = ClsSylazoCell.EnumCornerPosition.TopRight;
+                    c.CornerPosition = ClsSylazoCell.EnumCornerPosition.RightTop;
                     c.CornerSize = CornerSize;
                 }
             }
@@ -477,7 +477,7 @@ namespace VS2017CSF35
                     c.CellBackgroundImagePosition = ContentAlignment.BottomRight;
                     c.CornerNote = true;
                     c.CornerColor = CornerCellColor;
-                    c.CornerPosition = ClsSylazoCell.EnumCornerPosition.TopRight;
+                    c.CornerPosition = ClsSylazoCell.EnumCornerPosition.RightTop;
                     c.CornerSize = CornerSize;
                 }
             }
@@ -491,7 +491,7 @@ namespace VS2017CSF35
                 c = SylazoGridMap1.GetCell(P);
                 c.CornerNote = true;
                 c.CornerColor = CornerItem1Color;
-                c.CornerPosition = ClsSylazoCell.EnumCornerPosition.TopRight;
+                c.CornerPosition = ClsSylazoCell.EnumCornerPosition.RightTop;
                 c.CornerSize = CornerSize;
             }
 
@@ -503,7 +503,7 @@ namespace VS2017CSF35
                 c = SylazoGridMap1.GetCell(P);
                 c.CornerNote = true;
                 c.CornerColor = CornerItem2Color;
-                c.CornerPosition = ClsSylazoCell.EnumCornerPosition.TopRight;
+                c.CornerPosition = ClsSylazoCell.EnumCornerPosition.RightTop;
                 c.CornerSize = CornerSize;
 
             }
@@ -533,7 +533,7 @@ namespace VS2017CSF35
             c.CellY = E.CellY;
             c.CellBackColor = Color.Yellow;
             c.CornerNote = true;
-            c.CornerPosition = ClsSylazoCell.EnumCornerPosition.TopLeft;
+            c.CornerPosition = ClsSylazoCell.EnumCornerPosition.LeftTop;
             c.CornerColor = Color.Red;
             c.Title = E.CellX.ToString() + "," + E.CellY.ToString();
             c.CornerSize = 10;
@@ -551,7 +551,7 @@ namespace VS2017CSF35
             c.CellY = E.CellY;
             c.CellBackColor = Color.GreenYellow;
             c.CornerNote = true;
-            c.CornerPosition = ClsSylazoCell.EnumCornerPosition.TopRight;
+            c.CornerPosition = ClsSylazoCell.EnumCornerPosition.RightTop;
             c.CornerColor = Color.White;
             c.Title = E.CellX.ToString() + "," + E.CellY.ToString();
             c.CornerSize = 12;
