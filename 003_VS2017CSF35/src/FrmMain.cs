@@ -119,6 +119,7 @@ namespace VS2017CSF35
             nCell.CornerPosition = ClsSylazoCell.EnumCornerPosition.RightTop;
             nCell.CornerColor = Color.Red;
             SylazoGridMap1.SetCell(nCell);
+            SylazoGridMap1.Redraw();
         }
 
         private void CmdRemoveAll_Click(object sender, EventArgs e)
