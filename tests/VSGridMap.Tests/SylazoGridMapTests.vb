@@ -190,48 +190,29 @@ Public Class SylazoGridMapTests
     <InlineData(ContentAlignment.BottomLeft, 0, 2)>
     <InlineData(ContentAlignment.BottomCenter, 1, 2)>
     <InlineData(ContentAlignment.BottomRight, 2, 2)>
-    Public Sub TitleFollowsCellsTitleAlign(align As ContentAlignment, column As Integer, row As Integer)
-        Dim g As SylazoGridMap = NewGrid(60)
-        g.CellsTitleAlign = align
-        g.SetCell("a", 1, 1, "W").CellForeColor = Color.Black
-        Dim b As Bitmap = Snap(g)
-        Dim sx, sy, n As Integer
-        For x As Integer = 0 To 59
-            For y As Integer = 0 To 59
-                If b.GetPixel(x, y).GetBrightness < 0.3 Then sx += x : sy += y : n += 1
-            Next
-        Next
-        Assert.Equal({column, row}, {sx \ n \ 20, sy \ n \ 20})
-    End Sub
-
-    <Theory>
-    <InlineData(ContentAlignment.TopLeft, 0, 0)>
-    <InlineData(ContentAlignment.TopCenter, 10, 0)>
-    <InlineData(ContentAlignment.TopRight, 20, 0)>
-    <InlineData(ContentAlignment.MiddleLeft, 0, 10)>
-    <InlineData(ContentAlignment.MiddleCenter, 10, 10)>
-    <InlineData(ContentAlignment.MiddleRight, 20, 10)>
-    <InlineData(ContentAlignment.BottomLeft, 0, 20)>
-    <InlineData(ContentAlignment.BottomCenter, 10, 20)>
-    <InlineData(ContentAlignment.BottomRight, 20, 20)>
-    Public Sub CellImageFollowsItsPosition(position As ContentAlignment, left As Integer, top As Integer)
-        Dim img As New Bitmap(10, 10)
+    Public Sub TitleAndCellImageFollowTheirAlignment(align As ContentAlignment, column As Integer, row As Integer)
+        Dim img As New Bitmap(20, 20)
         Using gr As Graphics = Graphics.FromImage(img)
             gr.Clear(Color.Blue)
         End Using
-        Dim g As SylazoGridMap = NewGrid(30)
-        Dim c As ClsSylazoCell = g.SetCell("a", 2, 2, "", Nothing, False)
+        Dim g As SylazoGridMap = NewGrid(60)
+        g.CellsTitleAlign = align
+        g.SetCell("title", 1, 1, "W").CellForeColor = Color.Black
+        Dim c As ClsSylazoCell = g.SetCell("image", 2, 2, "", Nothing, False)
         c.CellBackgroundImage = img
-        c.CellBackgroundImagePosition = position
+        c.CellBackgroundImagePosition = align
         Dim b As Bitmap = Snap(g)
+        Dim sx, sy, n As Integer
         Dim blue As New List(Of Point)
-        For x As Integer = 30 To 60
-            For y As Integer = 30 To 60
+        For x As Integer = 0 To 120
+            For y As Integer = 0 To 120
+                If x < 60 And y < 60 And b.GetPixel(x, y).GetBrightness < 0.3 Then sx += x : sy += y : n += 1
                 If b.GetPixel(x, y).ToArgb = Color.Blue.ToArgb Then blue.Add(New Point(x, y))
             Next
         Next
-        Assert.Equal(New Point(30 + left + 9, 30 + top + 9), blue.Last)
-        Assert.True(blue.Count >= 81)
+        Assert.Equal({column, row}, {sx \ n \ 20, sy \ n \ 20})
+        Assert.Equal(New Point(60 + column * 20 + 19, 60 + row * 20 + 19), blue.Last)
+        Assert.True(blue.Count >= 361)
     End Sub
 
     <Theory>
