@@ -36,7 +36,8 @@ Public Class PackageTests
         Assert.Contains(GetType(SylazoGridMapDesigner).AssemblyQualifiedName,
             ComponentModel.TypeDescriptor.GetAttributes(g).OfType(Of ComponentModel.DesignerAttribute).Select(Function(a) a.DesignerTypeName))
         Using Host(g)
-            Dim c As ClsSylazoCell = g.SetCell("a", 1, 1)
+            Dim c As Object = g.SetCell("a", 1, 1)
+            Assert.IsType(Of ClsSylazoCell)(c)
             c.CellBackColor = Color.Red
             AssertColor(Color.Red, Snap(g).GetPixel(15, 15))
         End Using
