@@ -64,6 +64,18 @@ namespace VS2017CSF35.Tests
             }
         }
 
+        /// <summary>The colour the screen shows at a visible point of the map, once pending paints are done.</summary>
+        public int ScreenPixel(int x, int y)
+        {
+            Application.DoEvents();
+            using (var bmp = new Bitmap(1, 1))
+            {
+                using (var g = Graphics.FromImage(bmp))
+                    g.CopyFromScreen(Pic.PointToScreen(new Point(x, y)), Point.Empty, bmp.Size);
+                return bmp.GetPixel(0, 0).ToArgb();
+            }
+        }
+
         public void Dispose() => Form.Dispose();
     }
 }

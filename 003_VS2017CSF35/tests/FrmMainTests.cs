@@ -154,6 +154,14 @@ namespace VS2017CSF35.Tests
                 Assert.Equal(Html("#dddddd"), app.Pixel(17, 18 * 35 + 17));
                 Assert.Equal(Html("#A97735"), app.Pixel(16 * 35 + 17, 17 * 35 + 17));
                 Assert.All(Enumerable.Range(1, 138).Select(id => g.GetCell(id)), c => Assert.True(c.CornerNote && c.CellBackgroundImage != null));
+
+                // The screen, not only DrawToBitmap, shows the map image, the borders, cell 1's corner note and a new cell.
+                Assert.Equal(Html("#E0E0E0"), app.ScreenPixel(17, 17));
+                Assert.Equal(Color.Silver.ToArgb(), app.ScreenPixel(35, 60));
+                Assert.NotEqual(Html("#E0E0E0"), app.Pixel(66, 143));
+                Assert.Equal(app.Pixel(66, 143), app.ScreenPixel(66, 143));
+                app.Mouse("OnMouseDoubleClick", 52, 52);
+                Assert.Equal(Color.Yellow.ToArgb(), app.ScreenPixel(60, 60));
             }
         }
 
