@@ -969,6 +969,7 @@ Public Class SylazoGridMap
                 ' Zone ranges are 1-based and inclusive. Example: IniPosX 2, EndPosX 4 and
                 ' CellWidth 30 fill from x 30 with width 90, covering columns 2 to 4.
                 xGraphic.FillRectangle(xB, (xItem.IniPosX - 1) * CellWidth, (xItem.IniPosY - 1) * CellHeight, (xItem.EndPosX - xItem.IniPosX + 1) * CellWidth, (xItem.EndPosY - xItem.IniPosY + 1) * CellHeight)
+                xB.Dispose()
 #End Region
             Next
         End If
@@ -1021,6 +1022,7 @@ Public Class SylazoGridMap
                 xColor = System.Drawing.ColorTranslator.FromHtml(xItem.BackColorHTML)
                 xB = New SolidBrush(xColor)
                 xGraphic.FillRectangle(xB, (xItem.IniPosX - 1) * CellWidth, (xItem.IniPosY - 1) * CellHeight, (xItem.EndPosX - xItem.IniPosX + 1) * CellWidth, (xItem.EndPosY - xItem.IniPosY + 1) * CellHeight)
+                xB.Dispose()
             Next
         End If
 #End Region
@@ -1032,9 +1034,11 @@ Public Class SylazoGridMap
                 If i > 0 And j > 0 Then
                     Dim xObjCell As ClsSylazoCell = GetCell(i, j)
                     If xObjCell Is Nothing = False Then
+                        xP.Dispose()
                         xP = New Pen(xObjCell.CellBackColor, xWidthPen)
                         xB = New SolidBrush(xObjCell.CellBackColor)
                         xGraphic.FillRectangle(xB, xPosx, xPosy, Me.CellWidth, Me.CellHeight)
+                        xB.Dispose()
 
                         ' The image is drawn at its own size, aligned within the cell. Example: a
                         ' 20 px wide image in a 30 px cell with MiddleCenter starts 5 px in. A
@@ -1087,6 +1091,7 @@ Public Class SylazoGridMap
                         End If
 
                         If Me.ViewCellsTitle = True And xObjCell.ViewTitle = True Then
+                            xP.Dispose()
                             xP = New Pen(xObjCell.CellForeColor)
                             xB = New SolidBrush(xObjCell.CellForeColor)
                             Dim xMeasure As SizeF = xGraphic.MeasureString(xObjCell.Title, Me.CellsFont)
@@ -1119,6 +1124,7 @@ Public Class SylazoGridMap
                                 Case ContentAlignment.BottomRight
                                     xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, CSng(xPosx + CellWidth - xWd - xSpostaZ), CSng(xPosy + Me.CellHeight - xHg + xSpostaY - 1))
                             End Select
+                            xB.Dispose()
 
                         End If
 
@@ -1148,6 +1154,7 @@ Public Class SylazoGridMap
                                     xPoints(2) = New Point(xPosx, xPosy + CellHeight - xObjCell.CornerSize)
                             End Select
                             xGraphic.FillPolygon(xB, xPoints)
+                            xB.Dispose()
                         End If
                     End If
                 End If
@@ -1155,16 +1162,19 @@ Public Class SylazoGridMap
                 ' Drawn for every position, stored or not, after the cell content so the border
                 ' stays on top. With a 1 px pen the rectangle covers CellWidth+1 pixels, so
                 ' neighbours share edge lines.
+                xP.Dispose()
                 xP = New Pen(Me.MapBorderColor, xWidthPen)
                 xGraphic.DrawRectangle(xP, xPosx, xPosy, Me.CellWidth, Me.CellHeight)
             Next
         Next
 
+        xP.Dispose()
         xP = New Pen(Me.MapBorderColor, xWidthPen)
         ' The last column's right edge is at xWidth, one pixel outside PicGrid (0 to xWidth-1).
         ' The frame at xWidth-1 closes the right and bottom sides. Example: a 1500 px grid gets
         ' its frame edge at 1499.
         xGraphic.DrawRectangle(xP, 0, 0, xWidth - 1, xHeight - 1)
+        xP.Dispose()
 
         ' The scroll bars are recomputed on every paint.
         ControllaScrollBars()
