@@ -1100,29 +1100,29 @@ Public Class SylazoGridMap
                             ' Top titles are drawn 2 px down, middle ones 1 px down, and bottom
                             ' ones with no extra offset (xSpostaY - 1). The horizontal offset is
                             ' 0. A title wider than the cell overflows it.
-                            Dim xSpostaX As Integer = 2
+                            Dim xSpostaTop As Integer = 2
                             Dim xSpostaY As Integer = 1
-                            Dim xSpostaZ As Integer = 0
+                            Dim xSpostaX As Integer = 0
 
                             Select Case Me.CellsTitleAlign
                                 Case ContentAlignment.TopLeft
-                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, xPosx + xSpostaZ, xPosy + xSpostaX)
+                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, xPosx + xSpostaX, xPosy + xSpostaTop)
                                 Case ContentAlignment.TopCenter
-                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, CSng(xPosx + (CellWidth - xWd) / 2), xPosy + xSpostaX)
+                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, CSng(xPosx + (CellWidth - xWd) / 2), xPosy + xSpostaTop)
                                 Case ContentAlignment.TopRight
-                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, CSng(xPosx + CellWidth - xWd - xSpostaZ), xPosy + xSpostaX)
+                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, CSng(xPosx + CellWidth - xWd - xSpostaX), xPosy + xSpostaTop)
                                 Case ContentAlignment.MiddleLeft
-                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, xPosx + xSpostaZ, CSng(xPosy + ((Me.CellHeight - xHg) / 2) + xSpostaY))
+                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, xPosx + xSpostaX, CSng(xPosy + ((Me.CellHeight - xHg) / 2) + xSpostaY))
                                 Case ContentAlignment.MiddleCenter
                                     xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, CSng(xPosx + (CellWidth - xWd) / 2), CSng(xPosy + ((Me.CellHeight - xHg) / 2) + xSpostaY))
                                 Case ContentAlignment.MiddleRight
-                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, CSng(xPosx + CellWidth - xWd - xSpostaZ), CSng(xPosy + ((Me.CellHeight - xHg) / 2) + xSpostaY))
+                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, CSng(xPosx + CellWidth - xWd - xSpostaX), CSng(xPosy + ((Me.CellHeight - xHg) / 2) + xSpostaY))
                                 Case ContentAlignment.BottomLeft
-                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, xPosx + xSpostaZ, CSng(xPosy + Me.CellHeight - xHg + xSpostaY - 1))
+                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, xPosx + xSpostaX, CSng(xPosy + Me.CellHeight - xHg + xSpostaY - 1))
                                 Case ContentAlignment.BottomCenter
                                     xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, CSng(xPosx + (CellWidth - xWd) / 2), CSng(xPosy + Me.CellHeight - xHg + xSpostaY - 1))
                                 Case ContentAlignment.BottomRight
-                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, CSng(xPosx + CellWidth - xWd - xSpostaZ), CSng(xPosy + Me.CellHeight - xHg + xSpostaY - 1))
+                                    xGraphic.DrawString(xObjCell.Title, Me.CellsFont, xB, CSng(xPosx + CellWidth - xWd - xSpostaX), CSng(xPosy + Me.CellHeight - xHg + xSpostaY - 1))
                             End Select
                             xB.Dispose()
 
