@@ -944,17 +944,17 @@ Public Class SylazoGridMap
         Dim xB As Brush
 
 #Region "Background grid"
-        Dim xJsonData As String = ""
-        xJsonData = Me.BackgroundMapXML
+        Dim xMapData As String = ""
+        xMapData = Me.BackgroundMapXML
         ' XML zones: DTDs are prohibited and no resolver is set, so a document with a DTD throws
         ' instead of being read. A malformed string throws here on every paint.
-        If xJsonData <> "" Then
+        If xMapData <> "" Then
             Dim xDeserialized As ClsBackgroundGrid
 
             Dim xMgr As New ClsBackgroundGrid
             Dim xSer As New XmlSerializer(xMgr.GetType)
 
-            Using reader As TextReader = New StringReader(xJsonData)
+            Using reader As TextReader = New StringReader(xMapData)
                 Dim xSettings As New System.Xml.XmlReaderSettings With {.DtdProcessing = System.Xml.DtdProcessing.Prohibit, .XmlResolver = Nothing}
                 Using xmlReader As System.Xml.XmlReader = System.Xml.XmlReader.Create(reader, xSettings)
                     xDeserialized = CType(xSer.Deserialize(xmlReader), ClsBackgroundGrid)
@@ -975,14 +975,14 @@ Public Class SylazoGridMap
         End If
 
 
-        xJsonData = Me.BackgroundMapJSON
-        If xJsonData <> "" Then
+        xMapData = Me.BackgroundMapJSON
+        If xMapData <> "" Then
 
             Dim xElemento As String = ""
             ' Hand-written parser. InStr is 1-based and Substring is 0-based. The text kept lies
             ' between the first "[" after the "Items" key and the last "]". If "Items" is absent,
             ' InStr returns 0 and the search starts from the beginning.
-            xElemento = xJsonData.Substring(InStr(xJsonData, """Items"""))
+            xElemento = xMapData.Substring(InStr(xMapData, """Items"""))
             xElemento = xElemento.Substring(InStr(xElemento, "["))
             xElemento = xElemento.Substring(0, InStrRev(xElemento, "]") - 1).Trim
             ' Objects are split on "}," and fields on ",", so values may not contain commas or
