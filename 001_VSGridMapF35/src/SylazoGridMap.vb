@@ -757,31 +757,31 @@ Public Class SylazoGridMap
         ' source's, and the background image is not copied. Any cell with NewID is replaced, but a
         ' cell already at NewCellX/NewCellY stays, and GetCell(x, y) then returns whichever comes
         ' first. Returns Nothing without changes when oldID is unknown.
-        Dim xOldProduct As ClsSylazoCell = Nothing
-        Dim xCloneProduct As ClsSylazoCell = Nothing
+        Dim xOldCell As ClsSylazoCell = Nothing
+        Dim xCloneCell As ClsSylazoCell = Nothing
         If Not Cells Is Nothing Then
-            If Cells.TryGetValue(oldID, xOldProduct) Then
-                xCloneProduct = New ClsSylazoCell
-                With xCloneProduct
+            If Cells.TryGetValue(oldID, xOldCell) Then
+                xCloneCell = New ClsSylazoCell
+                With xCloneCell
                     .ID = NewID
                     .CellX = NewCellX
                     .CellY = NewCellY
-                    .Title = xOldProduct.Title
-                    .CellBackColor = xOldProduct.CellBackColor
-                    .CellForeColor = xOldProduct.CellForeColor
-                    .Data = xOldProduct.Data
-                    .ViewTitle = xOldProduct.ViewTitle
-                    .CornerNote = xOldProduct.CornerNote
-                    .CornerSize = xOldProduct.CornerSize
-                    .CornerPosition = xOldProduct.CornerPosition
-                    .CornerColor = xOldProduct.CornerColor
+                    .Title = xOldCell.Title
+                    .CellBackColor = xOldCell.CellBackColor
+                    .CellForeColor = xOldCell.CellForeColor
+                    .Data = xOldCell.Data
+                    .ViewTitle = xOldCell.ViewTitle
+                    .CornerNote = xOldCell.CornerNote
+                    .CornerSize = xOldCell.CornerSize
+                    .CornerPosition = xOldCell.CornerPosition
+                    .CornerColor = xOldCell.CornerColor
                 End With
-                RemoveCell(xCloneProduct.ID)
-                Cells(xCloneProduct.ID) = xCloneProduct
+                RemoveCell(xCloneCell.ID)
+                Cells(xCloneCell.ID) = xCloneCell
             End If
         End If
         Redraw()
-        Return xCloneProduct
+        Return xCloneCell
     End Function
 
     ''' <summary>
@@ -791,35 +791,35 @@ Public Class SylazoGridMap
         ' Unlike the ID overload, this removes the cell at the target coordinates; the indexer
         ' then overwrites any cell that already has NewID. When the old and new coordinates are
         ' equal, the source itself is removed and replaced by the copy.
-        Dim xOldProduct As ClsSylazoCell = Nothing
-        xOldProduct = GetCell(OldCellX, OldCellY)
-        If xOldProduct Is Nothing Then Return Nothing
+        Dim xOldCell As ClsSylazoCell = Nothing
+        xOldCell = GetCell(OldCellX, OldCellY)
+        If xOldCell Is Nothing Then Return Nothing
 
-        Dim xCloneProduct As ClsSylazoCell = Nothing
+        Dim xCloneCell As ClsSylazoCell = Nothing
 
         If Not Cells Is Nothing Then
-            If Cells.TryGetValue(xOldProduct.ID, xOldProduct) = True Then
-                xCloneProduct = New ClsSylazoCell
-                With xCloneProduct
+            If Cells.TryGetValue(xOldCell.ID, xOldCell) = True Then
+                xCloneCell = New ClsSylazoCell
+                With xCloneCell
                     .ID = NewID
                     .CellX = NewCellX
                     .CellY = NewCellY
-                    .Title = xOldProduct.Title
-                    .CellBackColor = xOldProduct.CellBackColor
-                    .CellForeColor = xOldProduct.CellForeColor
-                    .Data = xOldProduct.Data
-                    .ViewTitle = xOldProduct.ViewTitle
-                    .CornerNote = xOldProduct.CornerNote
-                    .CornerSize = xOldProduct.CornerSize
-                    .CornerPosition = xOldProduct.CornerPosition
-                    .CornerColor = xOldProduct.CornerColor
+                    .Title = xOldCell.Title
+                    .CellBackColor = xOldCell.CellBackColor
+                    .CellForeColor = xOldCell.CellForeColor
+                    .Data = xOldCell.Data
+                    .ViewTitle = xOldCell.ViewTitle
+                    .CornerNote = xOldCell.CornerNote
+                    .CornerSize = xOldCell.CornerSize
+                    .CornerPosition = xOldCell.CornerPosition
+                    .CornerColor = xOldCell.CornerColor
                 End With
                 RemoveCell(NewCellX, NewCellY)
-                Cells(xCloneProduct.ID) = xCloneProduct
+                Cells(xCloneCell.ID) = xCloneCell
             End If
         End If
         Redraw()
-        Return xCloneProduct
+        Return xCloneCell
     End Function
 
     Public Function GetCellsCount() As Integer
