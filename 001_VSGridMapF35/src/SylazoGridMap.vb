@@ -214,7 +214,7 @@ Public Class SylazoGridMap
     ''' <summary>
     ''' Last seen size. Resize compares against it to detect shrinking.
     ''' </summary>
-    Private lastWith As Integer = 0
+    Private lastWidth As Integer = 0
     Private lastHeight As Integer = 0
     ''' <summary>
     ''' True between MouseDown and MouseUp on PicGrid. MouseMove raises Dragging only while it is
@@ -1243,9 +1243,9 @@ Public Class SylazoGridMap
     ''' </summary>
     Private Sub SylazoGridMap_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         ' Only shrinking re-checks the scroll bars here; growth is picked up at the next paint.
-        ' lastWith starts at 0, so the first Resize only records the size.
-        If Me.Width < Me.lastWith Or Me.Height < Me.lastHeight Then ControllaScrollBars()
-        Me.lastWith = Me.Width
+        ' lastWidth starts at 0, so the first Resize only records the size.
+        If Me.Width < Me.lastWidth Or Me.Height < Me.lastHeight Then ControllaScrollBars()
+        Me.lastWidth = Me.Width
         Me.lastHeight = Me.Height
     End Sub
 
