@@ -1034,8 +1034,6 @@ Public Class SylazoGridMap
                 If i > 0 And j > 0 Then
                     Dim xObjCell As ClsSylazoCell = GetCell(i, j)
                     If xObjCell Is Nothing = False Then
-                        xP.Dispose()
-                        xP = New Pen(xObjCell.CellBackColor, xWidthPen)
                         xB = New SolidBrush(xObjCell.CellBackColor)
                         xGraphic.FillRectangle(xB, xPosx, xPosy, Me.CellWidth, Me.CellHeight)
                         xB.Dispose()
@@ -1091,8 +1089,6 @@ Public Class SylazoGridMap
                         End If
 
                         If Me.ViewCellsTitle = True And xObjCell.ViewTitle = True Then
-                            xP.Dispose()
-                            xP = New Pen(xObjCell.CellForeColor)
                             xB = New SolidBrush(xObjCell.CellForeColor)
                             Dim xMeasure As SizeF = xGraphic.MeasureString(xObjCell.Title, Me.CellsFont)
                             Dim xWd As Double = xMeasure.Width
