@@ -21,7 +21,6 @@ Public Class ClsSylazoCell
     Public Property CellForeColor As Color = Color.Black
     Public Property CellBackColor As Color = Color.White
 #Disable Warning BC42105 ' La función no devuelve un valor en todas las vías de acceso de código
-#Disable Warning BC42105 ' La función no devuelve un valor en todas las vías de acceso de código
     Private Property MCellBackgroundImage As Image = Nothing
     Public Property CellBackgroundImage As Image
         Get
@@ -31,7 +30,6 @@ Public Class ClsSylazoCell
             MCellBackgroundImage = value
         End Set
     End Property
-#Enable Warning BC42105 ' La función no devuelve un valor en todas las vías de acceso de código
 #Enable Warning BC42105 ' La función no devuelve un valor en todas las vías de acceso de código
     Private Property MCellBackgroundImagePosition As ContentAlignment = ContentAlignment.MiddleCenter
     Public Property CellBackgroundImagePosition As ContentAlignment
