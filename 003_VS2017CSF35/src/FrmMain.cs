@@ -193,7 +193,6 @@ namespace VS2017CSF35
             SylazoGridMap1.CellsTitleAlign = ContentAlignment.TopLeft;
             SylazoGridMap1.MapBackColor = Color.Beige;
             SylazoGridMap1.ForeColor = Color.Black;
-            ClsSylazoCell c = new ClsSylazoCell();
             Font myFont = new Font(this.Font.FontFamily, 7);
             SylazoGridMap1.CellsFont = myFont;
 
@@ -427,7 +426,7 @@ namespace VS2017CSF35
             Color CornerItem1Color = Color.FromArgb(180, 200, 0, 0);
             Color CornerCellColor = Color.FromArgb(180, 0, 200, 0);
             int CornerSize = 12;
-            ClsSylazoCell c = new ClsSylazoCell();
+            ClsSylazoCell c;
             //Celle per stabilimento
             int s = 0;
             int y = 0;
@@ -437,7 +436,6 @@ namespace VS2017CSF35
                 for (x = 2; x <= 12; x = x + 2)
                 {
                     s = s + 1;
-                    c = new ClsSylazoCell();
                     c = SylazoGridMap1.SetCell(s, x, y, s.ToString());
                     c.CellBackColor = Color.FromArgb(0, 0, 0, 0);
                     c.CellBackgroundImage = obj1;
@@ -454,7 +452,6 @@ namespace VS2017CSF35
                 for (x = 16; x <= 21; x++)
                 {
                     s = s + 1;
-                    c = new ClsSylazoCell();
                     c = SylazoGridMap1.SetCell(s, x, y, s.ToString());
                     c.CellBackColor = Color.FromArgb(0, 0, 0, 0);
                     c.CellBackgroundImage = obj3;
@@ -471,7 +468,6 @@ namespace VS2017CSF35
                 for (x = 16; x <= 27; x++)
                 {
                     s = s + 1;
-                    c = new ClsSylazoCell();
                     c = SylazoGridMap1.SetCell(s, x, y, s.ToString());
                     c.CellBackColor = Color.FromArgb(0, 0, 0, 0);
                     c.CellBackgroundImage = obj2;
@@ -488,7 +484,6 @@ namespace VS2017CSF35
             for (i = 1; i <= 50; i++)
             {
                 int P = rnd.Next(80) + 1;
-                c = new ClsSylazoCell();
                 c = SylazoGridMap1.GetCell(P);
                 c.CornerNote = true;
                 c.CornerColor = CornerItem1Color;
@@ -500,7 +495,6 @@ namespace VS2017CSF35
             for (i = 1; i <= 20; i++)
             {
                 int P = rnd.Next(80) + 1;
-                c = new ClsSylazoCell();
                 c = SylazoGridMap1.GetCell(P);
                 c.CornerNote = true;
                 c.CornerColor = CornerItem2Color;
