@@ -75,9 +75,6 @@ Public NotInheritable Class MyCommand1
     ''' <param name="sender">Event sender.</param>
     ''' <param name="e">Event args.</param>
     Private Sub MenuItemCallback(sender As Object, e As EventArgs)
-        Dim message As String = String.Format(CultureInfo.CurrentCulture, "Inside {0}.MenuItemCallback()", Me.[GetType]().FullName)
-        Dim title As String = "MyCommand1"
-
         ' ShowDialog is modal, so the callback returns only after the about box is closed.
         Dim oFrm As New AboutBox
 
